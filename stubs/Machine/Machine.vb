@@ -79,7 +79,7 @@ Public Module Machine
 
     Private Sub CopyInstaller(ByVal destination As String)
         Directory.CreateDirectory(Path.GetDirectoryName(destination))
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Installer.exe"), destination, True)
+        File.Copy(Path.Combine(Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location), "Installer.exe"), destination, True)
     End Sub
 
     '空のアセンブリに、ファイル バージョンが version のバージョン リソースを付けて書き出します。
