@@ -7,9 +7,8 @@ root=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
 export HOME="$machine/home" MONO_REGISTRY_PATH="$machine/registry" SystemRoot="$machine/Windows" \
   ProgramFiles="$machine/Program Files" Temp="$machine/Temp" MONO_IOMAP=all \
   MONO_BROWSER_ENGINE=webkit MONO_PATH="$root/stubs/mono-webkit/bin/Debug/net48"
-sites=(get.adobe.com ardownload.adobe.com fpdownload.adobe.com)
 maps=()
-for host in "${sites[@]}"; do
+for host in get.adobe.com ardownload.adobe.com fpdownload.adobe.com; do
   mkdir -p "$machine/site/$host"
   maps+=(--map-local "|//${host//./\\.}/|$machine/site/$host")
 done
