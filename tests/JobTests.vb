@@ -9,10 +9,15 @@ Public Class JobTests
     Private ReadOnly Site As String = Environment.GetEnvironmentVariable("SITE")
     Private ReadOnly Temp As String = Environment.GetEnvironmentVariable("Temp")
 
-    <Fact>
-    Public Sub StartAsksFirstAndNoEndsTheProgram()
+    'stubs/start の既定と同じく、Flash も Reader も古い状態です。
+    Private Sub InstallOldAndPublishLatest()
         Install(OldFlash, OldFlash, reader:="8.1.2")
         Publish(Site, LatestFlash, "9.1.3")
+    End Sub
+
+    <Fact>
+    Public Sub StartAsksFirstAndNoEndsTheProgram()
+        InstallOldAndPublishLatest()
         Dim Boxes As Dialogs = Dialogs.RunProgram(DialogResult.No)
         Assert.Equal({"バージョンチェックを実行します。よろしいですか？"}, Boxes.Texts)
         Assert.Equal("Flash_Reader_Update Ver." & Reflection.Assembly.GetEntryAssembly().GetName().Version.ToString(), Boxes.Titles(0))
@@ -48,8 +53,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub UpdateRunsEveryInstallerInOrderAndDeletesTheTempFolder()
-        Install(OldFlash, OldFlash, reader:="8.1.2")
-        Publish(Site, LatestFlash, "9.1.3")
+        InstallOldAndPublishLatest()
         File.Delete(Path.Combine(Temp, "installers.log"))
         Dim Boxes As Dialogs = Dialogs.RunProgram(DialogResult.Yes, DialogResult.OK, DialogResult.Yes, DialogResult.Yes, DialogResult.OK)
         Assert.Equal({"uninstall_flash_player.exe", "install_flash_player_ax.exe", "install_flash_player.exe", "AdbeRdr910_ja_JP.exe", "AdbeRdrUpd913_all_incr.msp"}, File.ReadAllLines(Path.Combine(Temp, "installers.log")))
@@ -75,8 +79,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub MissingDownloadIsReportedAndTheOtherStepsRun()
-        Install(OldFlash, OldFlash, reader:="8.1.2")
-        Publish(Site, LatestFlash, "9.1.3")
+        InstallOldAndPublishLatest()
         File.Delete(Path.Combine(Site, "fpdownload.adobe.com", "get", "flashplayer", "current", "install_flash_player_ax.exe"))
         File.Delete(Path.Combine(Temp, "installers.log"))
         Dim Boxes As Dialogs = Dialogs.RunProgram(DialogResult.Yes, DialogResult.OK, DialogResult.Yes, DialogResult.OK, DialogResult.Yes, DialogResult.OK)
