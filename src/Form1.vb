@@ -425,6 +425,7 @@ Public Class Form1
         Dim xyz As String = CType(rk.GetValue(Type), String)
 
         If xyz Is Nothing Then
+            rk.Close()
             Return "-1"
         Else
             '閉じる
@@ -468,17 +469,17 @@ Public Class Form1
             Return "-1"
         End If
 
-        VersionMax = String.Format("{0:D8}", Integer.Parse(Hex(VersionMax)))
-        VersionMin = String.Format("{0:D8}", Integer.Parse(Hex(VersionMin)))
+        VersionMax = String.Format("{0:X8}", CInt(VersionMax))
+        VersionMin = String.Format("{0:X8}", CInt(VersionMin))
 
         If VersionMax.Substring(0, 4) = "0000" Then
-            VersionMajor = Integer.Parse(VersionMax.Substring(4, 4))
-            VersionMinor = Integer.Parse(VersionMin.Substring(0, 4))
-            VersionBuild = Integer.Parse(VersionMin.Substring(4, 4))
+            VersionMajor = Integer.Parse(VersionMax.Substring(4, 4), Globalization.NumberStyles.HexNumber)
+            VersionMinor = Integer.Parse(VersionMin.Substring(0, 4), Globalization.NumberStyles.HexNumber)
+            VersionBuild = Integer.Parse(VersionMin.Substring(4, 4), Globalization.NumberStyles.HexNumber)
         Else
-            VersionMajor = Integer.Parse(VersionMax.Substring(0, 4))
-            VersionMinor = Integer.Parse(VersionMax.Substring(4, 4))
-            VersionBuild = Integer.Parse(VersionMin.Substring(0, 4))
+            VersionMajor = Integer.Parse(VersionMax.Substring(0, 4), Globalization.NumberStyles.HexNumber)
+            VersionMinor = Integer.Parse(VersionMax.Substring(4, 4), Globalization.NumberStyles.HexNumber)
+            VersionBuild = Integer.Parse(VersionMin.Substring(0, 4), Globalization.NumberStyles.HexNumber)
         End If
 
         Return (VersionMajor + "." + VersionMinor + "." + VersionBuild)
@@ -506,6 +507,7 @@ Public Class Form1
             If ((System.DateTime.Now - tm > T) And [try] > 0) Then
                 WebBrowser1.Navigate(TargetURL)
                 [try] -= 1
+                tm = System.DateTime.Now
             End If
         End While
         WebHtml = WebBrowser1.Document.Body.InnerHtml
@@ -706,6 +708,7 @@ Public Class Form1
                 Dim errorResponse = CType(ex.Response, HttpWebResponse)
 
                 StatusCode = errorResponse.StatusCode
+                errorResponse.Close()
             Else
                 If (Not Response Is Nothing) Then Response.Close()
                 Return "error"

@@ -15,6 +15,7 @@ Public Class RegistryAndFileTests
     <Theory>
     <InlineData("9.0", &H9, &H10003, "9.1.3")>
     <InlineData("8.0", &H80001, &H20000, "8.1.2")>
+    <InlineData("9.0", &H9, &H1000C, "9.1.12")>
     Public Sub ReadsReaderVersionInBothRegistryLayouts(ByVal key As String, ByVal max As Integer, ByVal min As Integer, ByVal expected As String)
         Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Adobe", False)
         WriteReader(key, max, min)

@@ -41,11 +41,11 @@ Public Module Machine
         End If
         If reader IsNot Nothing Then
             Dim Part As String() = reader.Split("."c)
-            'GetNowAdobeReaderVersion が読む形：VersionMax の 16 進の桁がメジャー、
-            'VersionMin の 16 進の上 4 桁がマイナー、下 4 桁がビルドです。
+            'GetNowAdobeReaderVersion が読む形：VersionMax の下位 16 ビットがメジャー、
+            'VersionMin の上位 16 ビットがマイナー、下位 16 ビットがビルドです。
             Using Key As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Adobe\Acrobat Reader\" & Part(0) & ".0\Installer")
-                Key.SetValue("VersionMax", Convert.ToInt32(Part(0), 16))
-                Key.SetValue("VersionMin", Convert.ToInt32(Part(1).PadLeft(4, "0"c) & Part(2).PadLeft(4, "0"c), 16))
+                Key.SetValue("VersionMax", CInt(Part(0)))
+                Key.SetValue("VersionMin", CInt(Part(1)) << 16 Or CInt(Part(2)))
             End Using
         End If
     End Sub
