@@ -101,7 +101,7 @@ Public Class Form1
 
     Function VersionCheck() As Boolean
 
-        Dim DownloadFlug As Boolean = False
+        Dim DownloadFlashPlayerFlug As Boolean = False
         Dim InstallFlashPlayerIeFlug As Boolean = False
         Dim InstallFlashPlayerOtherFlug As Boolean = False
         Dim DownloadReaderFlug As Boolean = False
@@ -129,34 +129,34 @@ Public Class Form1
         Dim ProgramFilesDir As String
 
         Dim IePluginKeyPath As String        '"SOFTWARE\Classes\CLSID\{D27CDB6E-AE6D-11cf-96B8-444553540000}\InprocServer32"    
-        Dim ClsidIeFlashFile As String        'IE default file
-        Dim ClsidFirefoxFlashFile As String    'Firefox default file
-        Dim ClsidOperaFlashFile As String    'Opera default file
+        Dim SystemFlashPluginFile As String        'system32 default file
+        Dim FirefoxFlashPluginFile As String    'Firefox default file
+        Dim OperaFlashPluginFile As String    'Opera default file
 
         Dim NowIeFlashVersion As String
-        Dim NewFirefoxFlashVersion As String
+        Dim NowSystemFlashVersion As String
         Dim NowIeFlashLocation As String
-        Dim NowFirefoxFlashLocation As String
+        Dim NowFirefoxFlashVersion As String
 
-        Dim LatestFlashDisplayVersion As String
-        Dim OtherBrowserLocation As String
+        Dim ResultMessage As String
+        Dim NowOperaFlashVersion As String
 
         WinDir = System.Environment.GetEnvironmentVariable("SystemRoot")                  'for flash player
         ProgramFilesDir = System.Environment.GetEnvironmentVariable("ProgramFiles")        'for flash player
 
         IePluginKeyPath = "SOFTWARE\Classes\CLSID\{D27CDB6E-AE6D-11cf-96B8-444553540000}\InprocServer32"        'for flash player
         NowIeFlashLocation = GetStringFromReg(IePluginKeyPath, "")                        'for flash player
-        ClsidIeFlashFile = WinDir + "\system32\Macromed\Flash\NPSWF32.dll"                'for flash player
-        ClsidFirefoxFlashFile = ProgramFilesDir + "\Mozilla Firefox\plugins\NPSWF32.dll"    'for flash player
-        ClsidOperaFlashFile = ProgramFilesDir + "\Opera\program\plugins\NPSWF32.dll"        'for flash player
+        SystemFlashPluginFile = WinDir + "\system32\Macromed\Flash\NPSWF32.dll"                'for flash player
+        FirefoxFlashPluginFile = ProgramFilesDir + "\Mozilla Firefox\plugins\NPSWF32.dll"    'for flash player
+        OperaFlashPluginFile = ProgramFilesDir + "\Opera\program\plugins\NPSWF32.dll"        'for flash player
 
         NowIeFlashVersion = GetFileVersion(NowIeFlashLocation)                    'for flash player
-        NewFirefoxFlashVersion = GetFileVersion(ClsidIeFlashFile)              'for flash player
-        NowFirefoxFlashLocation = GetFileVersion(ClsidFirefoxFlashFile)        'for flash player
-        OtherBrowserLocation = GetFileVersion(ClsidOperaFlashFile)            'for flash player
+        NowSystemFlashVersion = GetFileVersion(SystemFlashPluginFile)              'for flash player
+        NowFirefoxFlashVersion = GetFileVersion(FirefoxFlashPluginFile)        'for flash player
+        NowOperaFlashVersion = GetFileVersion(OperaFlashPluginFile)            'for flash player
 
-        LatestFlashDisplayVersion = ""
-        Dim FlashPlayerVersionGetErrorFlug As Boolean = False
+        ResultMessage = ""
+        Dim ProblemFoundFlug As Boolean = False
 
         StatusLabel.Text = "Adobe社Webサイトから最新バージョンの情報を取得しています。"
         LatestFlashVersion = DownloadHtmlAndGetVersion("http://get.adobe.com/jp/flashplayer/", "Adobe Flash Playerのバージョン ([0-9\.]+)")
@@ -173,17 +173,17 @@ Public Class Form1
         StatusLabel.Text = "FlashPlayerのバージョン情報を比較しています。"
 
         If LatestFlashVersion = "-1" Then
-            FlashPlayerVersionGetErrorFlug = True
-            LatestFlashDisplayVersion = "◆最新FlashPlayerのバージョン情報取得に失敗しました。" + vbCrLf
-        ElseIf NowIeFlashVersion = "-1" And NewFirefoxFlashVersion = "-1" And NowFirefoxFlashLocation = "-1" And OtherBrowserLocation = "-1" Then
-            LatestFlashDisplayVersion = "◆FlashPlayerは検出されませんでした。" + vbCrLf
+            ProblemFoundFlug = True
+            ResultMessage = "◆最新FlashPlayerのバージョン情報取得に失敗しました。" + vbCrLf
+        ElseIf NowIeFlashVersion = "-1" And NowSystemFlashVersion = "-1" And NowFirefoxFlashVersion = "-1" And NowOperaFlashVersion = "-1" Then
+            ResultMessage = "◆FlashPlayerは検出されませんでした。" + vbCrLf
         Else
 
-            If (LatestFlashVersion = NowIeFlashVersion Or NowIeFlashVersion = "-1") And (LatestFlashVersion = NewFirefoxFlashVersion Or NewFirefoxFlashVersion = "-1") And (LatestFlashVersion = NowFirefoxFlashLocation Or NowFirefoxFlashLocation = "-1") And (LatestFlashVersion = OtherBrowserLocation Or OtherBrowserLocation = "-1") Then
-                LatestFlashDisplayVersion = "◆全てのFlashPlayerは最新です。" + vbCrLf
+            If (LatestFlashVersion = NowIeFlashVersion Or NowIeFlashVersion = "-1") And (LatestFlashVersion = NowSystemFlashVersion Or NowSystemFlashVersion = "-1") And (LatestFlashVersion = NowFirefoxFlashVersion Or NowFirefoxFlashVersion = "-1") And (LatestFlashVersion = NowOperaFlashVersion Or NowOperaFlashVersion = "-1") Then
+                ResultMessage = "◆全てのFlashPlayerは最新です。" + vbCrLf
             Else
-                FlashPlayerVersionGetErrorFlug = True
-                LatestFlashDisplayVersion = "◆旧バージョンのFlashPlayerが検出されました。" + vbCrLf
+                ProblemFoundFlug = True
+                ResultMessage = "◆旧バージョンのFlashPlayerが検出されました。" + vbCrLf
             End If
 
             'IE用
@@ -191,29 +191,29 @@ Public Class Form1
                 If NowIeFlashVersion <> "-1" Then
                     If CheckBoxIeFlashPlayerUpdateEnable.Checked = True Then
 
-                        DownloadFlug = True
+                        DownloadFlashPlayerFlug = True
                         InstallFlashPlayerIeFlug = True
 
                         If CheckBoxOtherBrowserFlashPlayerUpdateEnable.Checked = True Then
-                            If (NewFirefoxFlashVersion <> "-1") Or (NowFirefoxFlashLocation <> "-1") Or (OtherBrowserLocation <> "-1") Or (OtherBrowserNewInstallFlug = True) Then
+                            If (NowSystemFlashVersion <> "-1") Or (NowFirefoxFlashVersion <> "-1") Or (NowOperaFlashVersion <> "-1") Or (OtherBrowserNewInstallFlug = True) Then
                                 InstallFlashPlayerOtherFlug = True
                             End If
                         End If
                     End If
                 Else
                     If IeNewInstallFlug = True Then
-                        DownloadFlug = True
+                        DownloadFlashPlayerFlug = True
                         InstallFlashPlayerIeFlug = True
                     End If
                 End If
             End If
 
             'IE以外のブラウザ
-            If (LatestFlashVersion <> NewFirefoxFlashVersion And NewFirefoxFlashVersion <> "-1") Or (LatestFlashVersion <> NowFirefoxFlashLocation And NowFirefoxFlashLocation <> "-1") Or (LatestFlashVersion <> OtherBrowserLocation And OtherBrowserLocation <> "-1") Then
-                If NewFirefoxFlashVersion <> "-1" Or NowFirefoxFlashLocation <> "-1" Or OtherBrowserLocation <> "-1" Then
+            If (LatestFlashVersion <> NowSystemFlashVersion And NowSystemFlashVersion <> "-1") Or (LatestFlashVersion <> NowFirefoxFlashVersion And NowFirefoxFlashVersion <> "-1") Or (LatestFlashVersion <> NowOperaFlashVersion And NowOperaFlashVersion <> "-1") Then
+                If NowSystemFlashVersion <> "-1" Or NowFirefoxFlashVersion <> "-1" Or NowOperaFlashVersion <> "-1" Then
                     If CheckBoxOtherBrowserFlashPlayerUpdateEnable.Checked = True Then
 
-                        DownloadFlug = True
+                        DownloadFlashPlayerFlug = True
                         InstallFlashPlayerOtherFlug = True
 
                         If CheckBoxIeFlashPlayerUpdateEnable.Checked = True Then
@@ -224,79 +224,79 @@ Public Class Form1
                     End If
                 Else
                     If OtherBrowserNewInstallFlug = True Then
-                        DownloadFlug = True
+                        DownloadFlashPlayerFlug = True
                         InstallFlashPlayerOtherFlug = True
                     End If
                 End If
             End If
 
-            LatestFlashDisplayVersion += vbCrLf + "　　最新バージョン　：　" + LatestFlashVersion + vbCrLf + _
+            ResultMessage += vbCrLf + "　　最新バージョン　：　" + LatestFlashVersion + vbCrLf + _
             "　　検出されたバージョン" + vbCrLf + _
             "　　　InternetExplorer用　：　"
 
             '古いバージョンだった場合の値と、最新を入れた場合のバージョン比較用兼表示用文字列生成
             If NowIeFlashVersion = "-1" Then
-                LatestFlashDisplayVersion += "未検出" + vbCrLf
+                ResultMessage += "未検出" + vbCrLf
             Else
-                LatestFlashDisplayVersion += NowIeFlashVersion + vbCrLf
+                ResultMessage += NowIeFlashVersion + vbCrLf
             End If
 
-            Dim NewFirefoxFlashVersionToNowFlash As String = "-1"
-            If NewFirefoxFlashVersion <> "-1" And (NewFirefoxFlashVersion <> LatestFlashVersion) Then NewFirefoxFlashVersionToNowFlash = NewFirefoxFlashVersion
-            If NowFirefoxFlashLocation <> "-1" And (NowFirefoxFlashLocation <> LatestFlashVersion) Then NewFirefoxFlashVersionToNowFlash = NowFirefoxFlashLocation
-            If OtherBrowserLocation <> "-1" And (OtherBrowserLocation <> LatestFlashVersion) Then NewFirefoxFlashVersionToNowFlash = OtherBrowserLocation
-            If NewFirefoxFlashVersionToNowFlash = "-1" And (NewFirefoxFlashVersion <> "-1" Or NowFirefoxFlashLocation <> "-1" Or OtherBrowserLocation <> "-1") Then NewFirefoxFlashVersionToNowFlash = LatestFlashVersion
+            Dim NowOtherBrowserFlashVersion As String = "-1"
+            If NowSystemFlashVersion <> "-1" And (NowSystemFlashVersion <> LatestFlashVersion) Then NowOtherBrowserFlashVersion = NowSystemFlashVersion
+            If NowFirefoxFlashVersion <> "-1" And (NowFirefoxFlashVersion <> LatestFlashVersion) Then NowOtherBrowserFlashVersion = NowFirefoxFlashVersion
+            If NowOperaFlashVersion <> "-1" And (NowOperaFlashVersion <> LatestFlashVersion) Then NowOtherBrowserFlashVersion = NowOperaFlashVersion
+            If NowOtherBrowserFlashVersion = "-1" And (NowSystemFlashVersion <> "-1" Or NowFirefoxFlashVersion <> "-1" Or NowOperaFlashVersion <> "-1") Then NowOtherBrowserFlashVersion = LatestFlashVersion
 
-            LatestFlashDisplayVersion += "　　　Firefox、Opera、Safari用　：　"
+            ResultMessage += "　　　Firefox、Opera、Safari用　：　"
 
             '古いバージョンだった場合の値と、最新を入れた場合のバージョン比較用兼表示用文字列生成
-            If NewFirefoxFlashVersionToNowFlash = "-1" Then
-                LatestFlashDisplayVersion += "未検出" + vbCrLf
+            If NowOtherBrowserFlashVersion = "-1" Then
+                ResultMessage += "未検出" + vbCrLf
             Else
-                LatestFlashDisplayVersion += NewFirefoxFlashVersionToNowFlash + vbCrLf
+                ResultMessage += NowOtherBrowserFlashVersion + vbCrLf
             End If
         End If
 
-        LatestFlashDisplayVersion += vbCrLf
+        ResultMessage += vbCrLf
         'Flashバージョン確認部 ここまで
 
 
         'Readerバージョンチェック後処理 ここから
         If LatestReaderVersion = "-1" Then
-            FlashPlayerVersionGetErrorFlug = True
-            LatestFlashDisplayVersion += "◆最新AdobeReaderのバージョン情報取得に失敗しました。" + vbCrLf
+            ProblemFoundFlug = True
+            ResultMessage += "◆最新AdobeReaderのバージョン情報取得に失敗しました。" + vbCrLf
         ElseIf NowAdobeReaderVersion = "-1" Then
-            LatestFlashDisplayVersion += "◆AdobeReaderは検出されませんでした。" + vbCrLf
+            ResultMessage += "◆AdobeReaderは検出されませんでした。" + vbCrLf
 
         ElseIf LatestReaderVersion = NowAdobeReaderVersion Then
-            LatestFlashDisplayVersion += "◆AdobeReaderは最新です。" + vbCrLf + vbCrLf
-            LatestFlashDisplayVersion += "　　最新バージョン　：　" + LatestReaderVersion + vbCrLf
-            LatestFlashDisplayVersion += "　　検出されたバージョン　：　" + NowAdobeReaderVersion + vbCrLf
+            ResultMessage += "◆AdobeReaderは最新です。" + vbCrLf + vbCrLf
+            ResultMessage += "　　最新バージョン　：　" + LatestReaderVersion + vbCrLf
+            ResultMessage += "　　検出されたバージョン　：　" + NowAdobeReaderVersion + vbCrLf
 
         ElseIf NowAdobeReaderVersion = "-1" Then
-            LatestFlashDisplayVersion += "◆AdobeReaderは検出されませんでした。"
+            ResultMessage += "◆AdobeReaderは検出されませんでした。"
         Else
 
-            FlashPlayerVersionGetErrorFlug = True
-            LatestFlashDisplayVersion += "◆旧バージョンのAdobeReaderが検出されました。" + vbCrLf + vbCrLf
-            LatestFlashDisplayVersion += "　　最新バージョン　：　" + LatestReaderVersion + vbCrLf
-            LatestFlashDisplayVersion += "　　検出されたバージョン　：　" + NowAdobeReaderVersion + vbCrLf
+            ProblemFoundFlug = True
+            ResultMessage += "◆旧バージョンのAdobeReaderが検出されました。" + vbCrLf + vbCrLf
+            ResultMessage += "　　最新バージョン　：　" + LatestReaderVersion + vbCrLf
+            ResultMessage += "　　検出されたバージョン　：　" + NowAdobeReaderVersion + vbCrLf
 
             'バージョン比較  2009/5/27追加
-            Dim Regex3 As New Regex("([0-9]+)\." + _
-                                    "([0-9]+)\." + _
-                                    "([0-9]+)", RegexOptions.IgnoreCase)
-            Dim Match3 As Match
+            Dim VersionRegex As New Regex("([0-9]+)\." + _
+                                          "([0-9]+)\." + _
+                                          "([0-9]+)", RegexOptions.IgnoreCase)
+            Dim VersionMatch As Match
 
-            Match3 = Regex3.Match(LatestReaderVersion)
-            LatestAdobeReaderVersion_MajorVersion = Match3.Groups(1).Value
-            LatestAdobeReaderVersion_MinorVersion = Match3.Groups(2).Value
-            LatestAdobeReaderVersion_Build = Match3.Groups(3).Value
+            VersionMatch = VersionRegex.Match(LatestReaderVersion)
+            LatestAdobeReaderVersion_MajorVersion = VersionMatch.Groups(1).Value
+            LatestAdobeReaderVersion_MinorVersion = VersionMatch.Groups(2).Value
+            LatestAdobeReaderVersion_Build = VersionMatch.Groups(3).Value
 
-            Match3 = Regex3.Match(NowAdobeReaderVersion)
-            NowAdobeReaderVersion_MajorVersion = Match3.Groups(1).Value
-            NowAdobeReaderVersion_MinorVersion = Match3.Groups(2).Value
-            NowAdobeReaderVersion_Build = Match3.Groups(3).Value
+            VersionMatch = VersionRegex.Match(NowAdobeReaderVersion)
+            NowAdobeReaderVersion_MajorVersion = VersionMatch.Groups(1).Value
+            NowAdobeReaderVersion_MinorVersion = VersionMatch.Groups(2).Value
+            NowAdobeReaderVersion_Build = VersionMatch.Groups(3).Value
 
             If LatestAdobeReaderVersion_Build = "0" Then
                 'Build0存在しない
@@ -314,15 +314,15 @@ Public Class Form1
 
 
         StatusLabel.Text = "完了"
-        If QuietMode = False Or FlashPlayerVersionGetErrorFlug = True Then
-            MsgBox(LatestFlashDisplayVersion, MsgBoxStyle.OkOnly, "Flash_Reader_Update Ver." + My.Application.Info.Version.ToString)
+        If QuietMode = False Or ProblemFoundFlug = True Then
+            MsgBox(ResultMessage, MsgBoxStyle.OkOnly, "Flash_Reader_Update Ver." + My.Application.Info.Version.ToString)
         End If
-        If DownloadFlug = True Or DownloadReaderFlug = True Or DownloadReaderMspFlug = True Then
+        If DownloadFlashPlayerFlug = True Or DownloadReaderFlug = True Or DownloadReaderMspFlug = True Then
             Dim IsConfirmYes As MsgBoxResult
 
             Dim UpdateFlow As String
             UpdateFlow = "アップデート処理は以下の順番で行われます。" + vbCrLf
-            If DownloadFlug = True Then
+            If DownloadFlashPlayerFlug = True Then
                 UpdateFlow += "　　・FlashPlayerのアンインストール" + vbCrLf
             End If
             If InstallFlashPlayerIeFlug = True Then
@@ -342,7 +342,7 @@ Public Class Form1
             IsConfirmYes = MsgBox(UpdateFlow, MsgBoxStyle.YesNo, "Flash_Reader_Update Ver." + My.Application.Info.Version.ToString)
             If IsConfirmYes = MsgBoxResult.Yes Then
 
-                If DownloadFlug = True Then
+                If DownloadFlashPlayerFlug = True Then
                     UninstallFlashPlayer()
                 End If
 
@@ -360,12 +360,12 @@ Public Class Form1
                 If DownloadReaderMspFlug = True Then
                     InstallAdobeReaderMsp(AdobeReaderMspUrl)
                 End If
-                Dim fymtemp As String
-                fymtemp = System.Environment.GetEnvironmentVariable("Temp")      'Temp
-                IsConfirmYes = MsgBox("一時ファイルを保存した以下のフォルダを削除します。よろしいですか？" + vbCrLf + fymtemp + "\flash_reader_update", MsgBoxStyle.YesNo)
+                Dim Temp As String
+                Temp = System.Environment.GetEnvironmentVariable("Temp")      'Temp
+                IsConfirmYes = MsgBox("一時ファイルを保存した以下のフォルダを削除します。よろしいですか？" + vbCrLf + Temp + "\flash_reader_update", MsgBoxStyle.YesNo)
 
                 If IsConfirmYes = MsgBoxResult.Yes Then
-                    System.IO.Directory.Delete(fymtemp + "\flash_reader_update", True)
+                    System.IO.Directory.Delete(Temp + "\flash_reader_update", True)
                 End If
                 MsgBox("アップデート完了")
             End If
