@@ -525,10 +525,10 @@ Public Class Form1
 
     Function GetLatestAdobeReaderVersion()
 
-        Dim DownloadURL As String
-        DownloadURL = DownloadHtmlAndGetVersion("http://get.adobe.com/jp/reader/", "Reader_([0-9\.]+)_")
+        Dim LatestVersion As String
+        LatestVersion = DownloadHtmlAndGetVersion("http://get.adobe.com/jp/reader/", "Reader_([0-9\.]+)_")
 
-        DownloadURL += ".0"
+        LatestVersion += ".0"
 
         Dim MajorVersion As String
         Dim MinorVersion As String
@@ -537,11 +537,11 @@ Public Class Form1
         Dim Regex As New Regex("([0-9]+)\." + _
                                 "([0-9]+)\." + _
                                 "([0-9]+)", RegexOptions.IgnoreCase)
-        Dim Match1 As Match
-        Match1 = Regex.Match(DownloadURL)
-        MajorVersion = Match1.Groups(1).Value
-        MinorVersion = Match1.Groups(2).Value
-        BuildVersion = Match1.Groups(3).Value
+        Dim Match As Match
+        Match = Regex.Match(LatestVersion)
+        MajorVersion = Match.Groups(1).Value
+        MinorVersion = Match.Groups(2).Value
+        BuildVersion = Match.Groups(3).Value
 
         If MajorVersion = "" Or MinorVersion = "" Or BuildVersion = "" Then
             Return "-1"
@@ -550,21 +550,18 @@ Public Class Form1
 
         AdobeReaderUrl = "https://ardownload.adobe.com/pub/adobe/reader/win/" + MajorVersion + ".x/" + MajorVersion + "." + MinorVersion + "/jpn/AdbeRdr" + MajorVersion + MinorVersion + BuildVersion + "_ja_JP.exe"
 
-        Dim RetryCount As Integer = 0
-        Dim MajorVersionWidndowCompare As Integer = Integer.Parse(MajorVersion)
+        Dim MajorVersionNumber As Integer = Integer.Parse(MajorVersion)
 
         Dim tempUrl As String
         Dim tempResult As String
         For BugFixVersion As Integer = 1 To 9
-            tempUrl = "https://ardownload.adobe.com/pub/adobe/reader/win/" & MajorVersionWidndowCompare & ".x/" & MajorVersionWidndowCompare & "." & MinorVersion & "." & BugFixVersion & "/misc/AdbeRdrUpd" & MajorVersionWidndowCompare & MinorVersion & BugFixVersion & "_all_incr.msp"
+            tempUrl = "https://ardownload.adobe.com/pub/adobe/reader/win/" & MajorVersionNumber & ".x/" & MajorVersionNumber & "." & MinorVersion & "." & BugFixVersion & "/misc/AdbeRdrUpd" & MajorVersionNumber & MinorVersion & BugFixVersion & "_all_incr.msp"
             tempResult = CheckUrlExists(tempUrl)
-
-            RetryCount += 1
             If tempResult = "error" Then
                 'エラーだった場合（ネットワークエラー）
                 Return "-1"
             ElseIf tempResult = "found" Then
-                DownloadURL = MajorVersionWidndowCompare & "." & MinorVersion & "." & BugFixVersion
+                LatestVersion = MajorVersionNumber & "." & MinorVersion & "." & BugFixVersion
                 AdobeReaderMspUrl = tempUrl
 
             Else
@@ -572,7 +569,7 @@ Public Class Form1
             End If
         Next
 
-        Return DownloadURL
+        Return LatestVersion
 
     End Function
 
