@@ -497,29 +497,29 @@ Public Class Form1
 
     Function DownloadHtmlAndGetVersion(ByVal TargetURL As String, ByVal RegExp As String) As String
         Dim WebHtml As String
-        Dim UserAgent As String = "Content-Type: application/x-www-form-urlencoded" + vbCrLf + "User-Agent: Mozilla/5.0 (Windows; U; Windows NT 5.1; ja; rv:1.9.1.3) Gecko/20090824 Firefox/3.5.3 (.NET CLR 3.5.30729)"
-        WebBrowser1.Navigate(TargetURL, Nothing, Nothing, UserAgent)
-        Dim T As New System.TimeSpan(0, 0, 10)
-        Dim tm As Date = System.DateTime.Now
-        Dim [try] As Integer = 5
+        Dim AdditionalHeaders As String = "Content-Type: application/x-www-form-urlencoded" + vbCrLf + "User-Agent: Mozilla/5.0 (Windows; U; Windows NT 5.1; ja; rv:1.9.1.3) Gecko/20090824 Firefox/3.5.3 (.NET CLR 3.5.30729)"
+        WebBrowser1.Navigate(TargetURL, Nothing, Nothing, AdditionalHeaders)
+        Dim RetryInterval As New System.TimeSpan(0, 0, 10)
+        Dim LastNavigateTime As Date = System.DateTime.Now
+        Dim RetriesLeft As Integer = 5
         While WebBrowser1.IsBusy Or WebBrowser1.ReadyState <> WebBrowserReadyState.Complete
             Application.DoEvents()
-            If ((System.DateTime.Now - tm > T) And [try] > 0) Then
+            If ((System.DateTime.Now - LastNavigateTime > RetryInterval) And RetriesLeft > 0) Then
                 WebBrowser1.Navigate(TargetURL)
-                [try] -= 1
-                tm = System.DateTime.Now
+                RetriesLeft -= 1
+                LastNavigateTime = System.DateTime.Now
             End If
         End While
         WebHtml = WebBrowser1.Document.Body.InnerHtml
 
         Dim Regex As New Regex(RegExp, RegexOptions.IgnoreCase)
-        Dim Match2 As Match
-        Match2 = Regex.Match(WebHtml)
+        Dim Match As Match
+        Match = Regex.Match(WebHtml)
 
-        If Match2.Groups(1).Value = "" Then
+        If Match.Groups(1).Value = "" Then
             Return "-1"
         End If
-        Return Match2.Groups(1).Value
+        Return Match.Groups(1).Value
 
     End Function
 
@@ -749,13 +749,13 @@ Public Class Form1
         MsgBox(TargetString + vbCrLf + RegExp)
 
         Dim Regex As New Regex(RegExp, RegexOptions.IgnoreCase)
-        Dim Match2 As Match
-        Match2 = Regex.Match(TargetString)
+        Dim Match As Match
+        Match = Regex.Match(TargetString)
 
-        If Match2.Groups(1).Value = "" Then
+        If Match.Groups(1).Value = "" Then
             Return CStr(False)
         End If
-        Return Match2.Groups(1).Value
+        Return Match.Groups(1).Value
 
 
     End Function
