@@ -87,11 +87,11 @@ Public Class Form1
 
     Function ReadSettingFromFile()
         Dim settingfile As String = "R:\setting.ini"
-        Dim stif As System.IO.StreamReader = New System.IO.StreamReader(settingfile, System.Text.Encoding.GetEncoding(932))
-        Dim jsondata As String
-        jsondata = stif.ReadToEnd()
-        stif.Close()
-        MsgBox(jsondata)
+        Dim SettingReader As System.IO.StreamReader = New System.IO.StreamReader(settingfile, System.Text.Encoding.GetEncoding(932))
+        Dim SettingText As String
+        SettingText = SettingReader.ReadToEnd()
+        SettingReader.Close()
+        MsgBox(SettingText)
         Return True
     End Function
 
@@ -121,7 +121,7 @@ Public Class Form1
         NowAdobeReaderVersion = GetNowAdobeReaderVersion()
 
         '最新のReaderVersionをサーバに問い合わせ
-        LatestReaderVersion = CStr(GetLatestAdobeReaderVersion())
+        LatestReaderVersion = GetLatestAdobeReaderVersion()
         StatusLabel.Text = "インストール済FlashPlayerのバージョン情報を取得しています。"
 
         '文字列結合用の一旦の変数
@@ -421,16 +421,16 @@ Public Class Form1
             Return "-1"
         End If
 
-        '文字列xxxを取得
-        Dim xyz As String = CType(rk.GetValue(Type), String)
+        '文字列の値を取得
+        Dim RegValue As String = CType(rk.GetValue(Type), String)
 
-        If xyz Is Nothing Then
+        If RegValue Is Nothing Then
             rk.Close()
             Return "-1"
         Else
             '閉じる
             rk.Close()
-            Return xyz
+            Return RegValue
         End If
     End Function
     Function GetFileVersion(ByVal FilePath As String) As String
@@ -680,10 +680,10 @@ Public Class Form1
         StatusLabel.Text = Title + "を実行しています。"
 
         Application.DoEvents()
-        Dim FylProcess = System.Diagnostics.Process.Start(DestinationFilePath)
-        FylProcess.WaitForExit()
-        FylProcess.Close()
-        FylProcess.Dispose()
+        Dim InstallerProcess = System.Diagnostics.Process.Start(DestinationFilePath)
+        InstallerProcess.WaitForExit()
+        InstallerProcess.Close()
+        InstallerProcess.Dispose()
         StatusLabel.Text = "完了"
         Return True
     End Function
@@ -811,7 +811,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxCheckUpdateEvery.SelectedIndexChanged
+    Private Sub ComboBoxCheckUpdateEvery_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxCheckUpdateEvery.SelectedIndexChanged
         RenewCheckUpdateInterval()
     End Sub
 
